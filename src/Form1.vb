@@ -115,15 +115,15 @@ Public Class Form1
             ' Each main-name offset is 7 bytes before its sub-name offset, for example 17802540 -
             ' 17802533 = 7.
             stream.Seek(17802540, SeekOrigin.Begin) 'seek to specified address
-            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream.Seek(17802356, SeekOrigin.Begin) 'seek to specified address
-            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream.Seek(17802644, SeekOrigin.Begin) 'seek to specified address
-            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream.Seek(17802984, SeekOrigin.Begin) 'seek to specified address
-            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream.Seek(18152180, SeekOrigin.Begin) 'seek to specified address
-            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream.Seek(17802533, SeekOrigin.Begin) 'seek to specified address
             binaryStream.Write(txtMainName.Text.ToCharArray(), 0, 6)  'to write
             stream.Seek(17802349, SeekOrigin.Begin) 'seek to specified address
@@ -141,7 +141,7 @@ Public Class Form1
             Dim binaryStream1 As BinaryWriter = New BinaryWriter(stream1)
             ' Same 7-byte pairing in the settings file: 548124 - 548117 = 7.
             stream1.Seek(548124, SeekOrigin.Begin) 'seek to specified address
-            binaryStream1.Write(txtSubMainName.Text.ToCharArray(), 0, 6)  'to write
+            binaryStream1.Write(txtSubMainName.Text.ToCharArray(), 0, 25)  'to write
             stream1.Seek(548117, SeekOrigin.Begin) 'seek to specified address
             binaryStream1.Write(txtMainName.Text.ToCharArray(), 0, 6)  'to write
             binaryStream1.Close()
