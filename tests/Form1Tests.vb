@@ -6,6 +6,7 @@ Public Class Form1Tests
     Implements IDisposable
 
     Private Const MainAt As Long = 17802533
+    Private Const OldNames As String = "OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1"
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly Form As New Form1
 
@@ -68,8 +69,8 @@ Public Class Form1Tests
     ' pes2012.exe with "OLDMAI" as Main Name and "OLDSUBMAINNAMEOLDSUBMAIN1" as SubMain Name,
     ' and a settings.exe, both dropped in the program's order.
     Private Function DropBoth() As String()
-        Dim pes As String = MakeFile("pes2012.exe", 18152200, MainAt, "OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1")
-        Dim settings As String = MakeFile("settings.exe", 548200, 548117, "OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1")
+        Dim pes As String = MakeFile("pes2012.exe", 18152200, MainAt, OldNames)
+        Dim settings As String = MakeFile("settings.exe", 548200, 548117, OldNames)
         Raise("OnDragDrop", Form.Panel1, Drag(Files(pes)))
         Raise("OnDragDrop", Form.Panel2, Drag(Files(settings)))
         Return {pes, settings}
@@ -85,7 +86,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DroppingBothFilesLoadsTheNamesOutOfPes2012()
-        Dim pes As String = MakeFile("pes2012.exe", 18152200, MainAt, "OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1")
+        Dim pes As String = MakeFile("pes2012.exe", 18152200, MainAt, OldNames)
         Raise("OnDragDrop", Form.Panel2, Drag(Files(MakeFile("settings.exe", 548200, 0, ""))))
         Assert.Equal("Setting.exe Get !", Form.lblFileGet.Text)
         Assert.Equal("", Form.txtMainName.Text)
@@ -125,8 +126,8 @@ Public Class Form1Tests
             Assert.Equal("NEWSUBMAINNAMENEWSUBMAIN2", ReadAt(dropped(0), subAt, 25))
         Next
         Assert.Equal("NEWMAI/NEWSUBMAINNAMENEWSUBMAIN2", ReadAt(dropped(1), 548117, 32))
-        Assert.Equal("OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1", ReadAt(dropped(0) & ".backup", MainAt, 32))
-        Assert.Equal("OLDMAI/OLDSUBMAINNAMEOLDSUBMAIN1", ReadAt(dropped(1) & ".backup", 548117, 32))
+        Assert.Equal(OldNames, ReadAt(dropped(0) & ".backup", MainAt, 32))
+        Assert.Equal(OldNames, ReadAt(dropped(1) & ".backup", 548117, 32))
         Assert.Equal("No File !", Form.lblFileGet.Text)
     End Sub
 
