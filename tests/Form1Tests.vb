@@ -132,7 +132,15 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ApplyWithAShortNameWritesNothing()
+    Public Sub ApplyWithAMissingFileOrAShortNameWritesNothing()
+        Dim pes As String = MakeFile("pes2012.exe", 18152200, MainAt, OldNames)
+        Raise("OnDragDrop", Form.Panel1, Drag(Files(pes)))
+        Form.txtMainName.Text = "NEWMAI"
+        Form.txtSubMainName.Text = "NEWSUBMAINNAMENEWSUBMAIN2"
+        Dim unchanged As Byte() = IO.File.ReadAllBytes(pes)
+        Assert.Equal(1, CloseDialogs(AddressOf Form.cmd_Apply.PerformClick))
+        Assert.Equal(unchanged, IO.File.ReadAllBytes(pes))
+
         Dim dropped As String() = DropBoth()
         Dim before As Byte()() = {IO.File.ReadAllBytes(dropped(0)), IO.File.ReadAllBytes(dropped(1))}
         Form.txtMainName.Text = "NEW"
