@@ -16,7 +16,7 @@ Public Class Form1
             lblPes12_Exe.Text = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
             ' Takes the last 11 characters of the path. For example, a 19-character path gives
             ' start 9 and covers characters 9 to 19.
-            Dim QName As String = Mid(lblPes12_Exe.Text, Val(Len(lblPes12_Exe.Text) - 10), 11)
+            Dim QName As String = Mid(lblPes12_Exe.Text, Len(lblPes12_Exe.Text) - 10, 11)
             If QName = "pes2012.exe" Then
                 If lblFileGet.Text = "No File !" Then
                     lblFileGet.Text = "Pes2012.exe Get !"
@@ -49,7 +49,7 @@ Public Class Form1
         Try
             lbl_Setting.Text = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
             ' Takes the last 12 characters, the length of "settings.exe".
-            Dim QName As String = Mid(lbl_Setting.Text, Val(Len(lbl_Setting.Text) - 11), 12)
+            Dim QName As String = Mid(lbl_Setting.Text, Len(lbl_Setting.Text) - 11, 12)
             If QName = "settings.exe" Then
                 If lblFileGet.Text = "No File !" Then
                     lblFileGet.Text = "Setting.exe Get !"
