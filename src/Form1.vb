@@ -79,7 +79,7 @@ Public Class Form1
     ''' Reads the current names from the game executable. The 25 and 6 byte lengths match the text
     ''' box MaxLength values and the length check in Apply.
     ''' </summary>
-    Private Function LoadDir()
+    Private Sub LoadDir()
         Try
             Using br As New BinaryReader(File.Open(lblPes12_Exe.Text, FileMode.Open))
                 br.BaseStream.Seek(17802540, SeekOrigin.Begin)
@@ -99,7 +99,7 @@ Public Class Form1
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
-    End Function
+    End Sub
 
     Private Sub cmd_Apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Apply.Click
         ' Both names must be exactly full length, the same byte counts that LoadDir reads.
