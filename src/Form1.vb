@@ -166,7 +166,7 @@ Public Class Form1
         lblFileGet.Text = "No File !"
     End Sub
 
-    Function App_Path() As Object
+    Function App_Path() As String
         Return AppDomain.CurrentDomain.BaseDirectory
     End Function
 
